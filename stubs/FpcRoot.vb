@@ -16,8 +16,9 @@ Public Class FpcArray
     Public ReadOnly Property Servers As List(Of FpcServer)
         Get
             Dim result As New List(Of FpcServer)
-            For index = 0 To ReadServerLines().Length - 1
-                result.Add(New FpcServer(index))
+            Dim lines = ReadServerLines()
+            For index = 0 To lines.Length - 1
+                result.Add(New FpcServer(index, lines(index)))
             Next
             Return result
         End Get
@@ -31,8 +32,8 @@ End Class
 Public Class FpcServer
     Public ReadOnly Property DistributionStatus As FpcDistributionStatus
 
-    Friend Sub New(index As Integer)
-        DistributionStatus = New FpcDistributionStatus(index)
+    Friend Sub New(index As Integer, line As String)
+        DistributionStatus = New FpcDistributionStatus(index, line)
     End Sub
 End Class
 
@@ -40,14 +41,18 @@ Public Class FpcDistributionStatus
     Private ReadOnly index As Integer
     Public Property Status As Integer
 
-    Friend Sub New(index As Integer)
+    Friend Sub New(index As Integer, line As String)
         Me.index = index
-        Refresh()
+        ReadStatus(line)
     End Sub
 
     ''' <summary>Reads this server's status from the server file again.</summary>
     Public Sub Refresh()
-        Dim fields = FpcArray.ReadServerLines()(index).Split({" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+        ReadStatus(FpcArray.ReadServerLines()(index))
+    End Sub
+
+    Private Sub ReadStatus(line As String)
+        Dim fields = line.Split({" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
         Status = Integer.Parse(fields(fields.Length - 1))
     End Sub
 End Class

@@ -21,7 +21,6 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub EachStatusShowsItsOwnIconAndText()
-        SetServers(2)
         Using form As New Form1()
             Dim cases = {(3, form.ICOError, "Error"), (2, form.ICOGreen2, "Synched"), (0, form.ICORed, "Not Synched"),
                          (1, form.ICOYellow, "Updating"), (7, form.ICOError, "Error")}
