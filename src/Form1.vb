@@ -43,12 +43,17 @@ Public Const SWP_NOSIZE As Integer = &H1
         Dim oDist As Object
         Dim oServer As Object
         Dim oStatus As Object
-        ' Every server writes the same icons and label, so after the loop they show the last
-        ' server's state.
+        Dim nRank As Integer
+        Dim nWorst As Integer = -1
+        ' The icons and label show the worst server's state: an error, then not synched, then
+        ' updating, then synched; a server in a better state leaves them as they are.
         For Each oServer In cArray.Servers
             oDistStatus = oServer.DistributionStatus
             oDistStatus.refresh()
             oStatus = oDistStatus.status
+            nRank = If(oStatus = 2, 0, If(oStatus = 1, 1, If(oStatus = 0, 2, 3)))
+            If nRank < nWorst Then Continue For
+            nWorst = nRank
 
             ' Exactly one icon is made visible in each branch, and any status outside 0 to 3 is
             ' shown as an error.

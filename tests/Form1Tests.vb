@@ -34,12 +34,16 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub TheLastServerDecides()
-        SetServers(0, 2)
+    Public Sub TheWorstServerDecidesOnEachTick()
         Using form As New Form1()
-            Tick(form)
-            Assert.Equal({form.ICOGreen2}, VisibleStatusIcons(form))
-            Assert.Equal("Synched", form.Status.Text)
+            Dim cases = {({3, 2}, form.ICOError, "Error"), ({1, 0, 1}, form.ICORed, "Not Synched"),
+                         ({2, 1, 2}, form.ICOYellow, "Updating")}
+            For Each c In cases
+                SetServers(c.Item1)
+                Tick(form)
+                Assert.Equal({c.Item2}, VisibleStatusIcons(form))
+                Assert.Equal(c.Item3, form.Status.Text)
+            Next
         End Using
     End Sub
 
