@@ -20,24 +20,11 @@ Public Class Form1Tests
     End Function
 
     <Fact>
-    Public Sub EachStatusShowsItsOwnIconAndText()
+    Public Sub EachTickShowsTheWorstServersIconAndText()
         Using form As New Form1()
-            Dim cases = {(3, form.ICOError, "Error"), (2, form.ICOGreen2, "Synched"), (0, form.ICORed, "Not Synched"),
-                         (1, form.ICOYellow, "Updating"), (7, form.ICOError, "Error")}
-            For Each c In cases
-                SetServers(c.Item1)
-                Tick(form)
-                Assert.Equal({c.Item2}, VisibleStatusIcons(form))
-                Assert.Equal(c.Item3, form.Status.Text)
-            Next
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub TheWorstServerDecidesOnEachTick()
-        Using form As New Form1()
-            Dim cases = {({3, 2}, form.ICOError, "Error"), ({1, 0, 1}, form.ICORed, "Not Synched"),
-                         ({2, 1, 2}, form.ICOYellow, "Updating")}
+            Dim cases = {({3}, form.ICOError, "Error"), ({2}, form.ICOGreen2, "Synched"), ({0}, form.ICORed, "Not Synched"),
+                         ({1}, form.ICOYellow, "Updating"), ({7}, form.ICOError, "Error"), ({3, 2}, form.ICOError, "Error"),
+                         ({1, 0, 1}, form.ICORed, "Not Synched"), ({2, 1, 2}, form.ICOYellow, "Updating")}
             For Each c In cases
                 SetServers(c.Item1)
                 Tick(form)
